@@ -1,0 +1,14 @@
+Imports System.Windows.Forms
+Imports Transcribe.Engine
+
+Public Class ImportedDataTableListViewItem
+    Inherits DataListViewItem(Of ImportedDataTable)
+
+    Public Sub New(ByVal object_ As ImportedDataTable)
+        MyBase.New(object_)
+
+        Me.Text = object_.TableName
+        ' Every table row uses image 0 of the owning list's image list.
+        Me.ImageIndex = 0
+    End Sub
+End Class
