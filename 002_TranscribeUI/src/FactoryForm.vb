@@ -106,7 +106,7 @@ Friend Class FactoryForm
         End If
     End Sub
 
-    Private Sub lstTypes_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstTypes_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwTypes.DoubleClick
         Accept()
     End Sub
 

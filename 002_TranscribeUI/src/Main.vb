@@ -9,7 +9,7 @@ Module Main
         Application.EnableVisualStyles()
         Application.DoEvents()
 
-        PluginManager.CreateInstance(Path.GetDirectoryName(Application.ExecutablePath))
+        PluginManager.CreateInstance(Application.ExecutablePath)
 
         TranscribeUIManager.InitialiseInstance()
         ' No message loop runs yet at startup, so ShowPrepare blocks inside Application.Run
