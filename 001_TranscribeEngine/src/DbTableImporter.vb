@@ -63,7 +63,7 @@ Public Class DbTableImporter
                 cmd = InsertCommand
             ElseIf row.RowState = DataRowState.Modified Then
                 cmd = UpdateCommand
-                For Each dataCol As SourceDataColumn In Table.PrimaryKey
+                For Each dataCol As DataColumn In Table.PrimaryKey
                     param = CType(cmd.Parameters("Old" & dataCol.ColumnName), IDbDataParameter)
                     param.Value = row(dataCol)
                 Next
