@@ -19,6 +19,17 @@ Friend Class TestUIManager
     End Function
 End Class
 
+''' <summary>
+''' Tests that open windows: each test's windows are closed after it.
+''' </summary>
+Public MustInherit Class WindowTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAllWindows()
+    End Sub
+End Class
+
 Friend Module Fixture
     Private _ui As TestUIManager
 
@@ -133,9 +144,16 @@ Friend Module Fixture
         timer.Start()
     End Sub
 
-    Sub CloseOtherWindows(ByVal keep As Form)
+    ''' <summary>
+    ''' Raises a control's event as the user's action would, through its protected On... method.
+    ''' </summary>
+    Sub Raise(ByVal control As Control, ByVal onMethod As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, New Object() {e})
+    End Sub
+
+    Sub CloseAllWindows()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f IsNot keep Then f.Close()
+            f.Close()
         Next
     End Sub
 

@@ -2,6 +2,7 @@
 ''' The program's start: its plug-in scan, its windows and their Window and Help menus.
 ''' </summary>
 Public Class ProgramTests
+    Inherits WindowTests
 
     <Fact>
     Public Sub PluginScanFromTheExePathListsTheBuiltInTypes()
@@ -23,22 +24,20 @@ Public Class ProgramTests
     <Fact>
     Public Sub WindowMenuOpensEachWindowAndHelpShowsAbout()
         UI().CurrentProject = New ImportProject
-        Using form As New PrepareForm
-            form.Show()
-            form.TargetSchemaToolStripMenuItem.PerformClick()
-            form.DeduplicationToolStripMenuItem.PerformClick()
-            form.ImportToolStripMenuItem.PerformClick()
-            Dim shown As String = ""
-            WhenShown("AboutForm", Sub(f)
-                                       shown = DirectCast(f, AboutForm).lblName.Text
-                                       DirectCast(f, AboutForm).btnOK.PerformClick()
-                                   End Sub)
-            form.AboutToolStripMenuItem.PerformClick()
+        Dim form As New PrepareForm
+        form.Show()
+        form.TargetSchemaToolStripMenuItem.PerformClick()
+        form.DeduplicationToolStripMenuItem.PerformClick()
+        form.ImportToolStripMenuItem.PerformClick()
+        Dim shown As String = ""
+        WhenShown("AboutForm", Sub(f)
+                                   shown = DirectCast(f, AboutForm).lblName.Text
+                                   DirectCast(f, AboutForm).btnOK.PerformClick()
+                               End Sub)
+        form.AboutToolStripMenuItem.PerformClick()
 
-            Dim open As List(Of String) = Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name).ToList()
-            Assert.Equal({"PrepareForm", "TargetSchemaForm", "DeDuplicationForm", "ImportForm"}, open)
-            Assert.Equal("TranscribeUI", shown)
-            CloseOtherWindows(form)
-        End Using
+        Dim open As List(Of String) = Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name).ToList()
+        Assert.Equal({"PrepareForm", "TargetSchemaForm", "DeDuplicationForm", "ImportForm"}, open)
+        Assert.Equal("TranscribeUI", shown)
     End Sub
 End Class

@@ -13,6 +13,8 @@ Public Class TypeDialog
     End Sub
 
     Public Sub New(ByVal typeInfos As List(Of TypeInfo))
+        ' Starts from the defaults, so the picker is never shown at zero size.
+        Reset()
         _typeInfos = typeInfos
 
         ' The caption uses the first entry's type name, e.g. "Select Customer...". An empty list
