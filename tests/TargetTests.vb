@@ -55,14 +55,15 @@ Public Class TargetTests
     <Fact>
     Public Sub LoadExternalDataBringsInTheTargetsRows()
         Dim project As ImportProject = NewProject(MakeTarget(TargetSql & "INSERT INTO Customer VALUES ('9', 'Zoe', 'zoe@example.org', 'NZ');"))
-        AddSource(project, "Id,Name" & vbLf & "1,Ann" & vbLf, "Customer", Simple("Id", "Id"), Simple("Name", "Name"))
+        AddSource(project, "Id,Name" & vbLf & "1,Ann" & vbLf & "9,Zed" & vbLf, "Customer", Simple("Id", "Id"), Simple("Name", "Name"))
 
         project.CreateImportDataSet()
         project.LoadExternalData()
 
         Dim existing As DataRow = Row(Table(project, "Customer"), "9")
-        Assert.Equal("Database", existing("_Source_Table"))
-        Assert.Equal("zoe@example.org", existing("Email"))
+        Assert.Equal({"Database", "Zoe", "zoe@example.org"}, {existing("_Source_Table"), existing("Name"), existing("Email")})
+        Assert.Equal(DataRowState.Unchanged, existing.RowState)
+        Assert.Equal(2, Table(project, "Customer").Rows.Count)
         Assert.Equal(DBNull.Value, Row(Table(project, "Customer"), "1")("Email"))
     End Sub
 

@@ -86,6 +86,9 @@ Public MustInherit Class DbTargetProvider
     Public Overrides Sub FillTable(table As ImportedDataTable)
         Dim adaptor As Common.DbDataAdapter = CreateDataAdapter()
         adaptor.SelectCommand = CreateCommand(GenerateSelectCommand(table.TableName))
+        ' A source row whose key is already in the target is refreshed from it, as unchanged rows
+        ' are; without this, Fill adds a second row with that key and fails on the constraint.
+        adaptor.FillLoadOption = LoadOption.OverwriteChanges
         adaptor.Fill(table)
     End Sub
 
