@@ -26,6 +26,7 @@ Public Class SchemaWindowTests
         Dim name As TargetColumn = Assert.IsType(Of TargetColumn)(form.pgdSelected.SelectedObject)
         name.DuplicateScore = 0.5
         DirectCast(form.tvwSchema.Nodes(0).Nodes(2), TargetColumnTreeNode).Column.Primary = True
+        DirectCast(form.tvwSchema.Nodes(0), TargetEntityTreeNode).Entity.DuplicateChecker = GetType(NeverDuplicateChecker)
         Dim fileName As String = TempFile("schema.xml")
         form.SaveSchema(fileName)
 
@@ -34,6 +35,7 @@ Public Class SchemaWindowTests
         TestUIManager.NextFile = fileName
         form.LoadToolStripMenuItem.PerformClick()
         Assert.Equal("Customer: Id*=1 Name=0.5 Email*=1; Country: Code*=1 Name=1", Tree(form))
+        Assert.Equal(GetType(NeverDuplicateChecker), DirectCast(form.tvwSchema.Nodes(0), TargetEntityTreeNode).Entity.DuplicateChecker)
 
         Execute(TargetFile(UI().CurrentProject), "ALTER TABLE Customer ADD COLUMN Phone TEXT")
         form.RefreshToolStripMenuItem.PerformClick()
@@ -55,4 +57,13 @@ Public Class SchemaWindowTests
         Assert.Same(entity, form.pgdSelected.SelectedObject)
         Assert.Equal(GetType(StandardDuplicateChecker), entity.DuplicateChecker)
     End Sub
+End Class
+
+''' <summary>A checker other than the standard one, for the schema's round trip.</summary>
+Public Class NeverDuplicateChecker
+    Implements IDuplicateChecker
+
+    Public Function IsDuplicate(ByVal dr1 As DataRow, ByVal dr2 As DataRow) As DuplicateCheckResult Implements IDuplicateChecker.IsDuplicate
+        Return New DuplicateCheckResult(dr1, dr2)
+    End Function
 End Class

@@ -58,7 +58,7 @@ Public Class TargetEntity
     <XmlIgnore()> _
     Public Property DuplicateCheckerNameSpecified() As Boolean
         Get
-            Return DuplicateChecker Is GetType(IDuplicateChecker)
+            Return GetType(IDuplicateChecker).IsAssignableFrom(DuplicateChecker)
         End Get
         Set(ByVal value As Boolean)
 
