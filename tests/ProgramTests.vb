@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports System.Reflection.Emit
+
 ''' <summary>
 ''' The program's start: its plug-in scan, its windows and their Window and Help menus.
 ''' </summary>
@@ -12,6 +15,17 @@ Public Class ProgramTests
         Assert.Contains(GetType(CsvRowSource), PluginManager.Instance.RowSources)
         Assert.Contains(GetType(AccessDbTargetProvider), PluginManager.Instance.Targets)
         Assert.Contains(GetType(StandardDuplicateChecker), PluginManager.Instance.DuplicationCheckers)
+
+        ' A plug-in whose base type is in an assembly that is not there.
+        Dim folder As String = Path.GetDirectoryName(TempFile("TranscribeUI.exe"))
+        Dim missing As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("MissingBase"), AssemblyBuilderAccess.Save, folder)
+        Dim baseType As Type = missing.DefineDynamicModule("MissingBase", "MissingBase.dll").DefineType("MissingBase.Base", TypeAttributes.Public).CreateType()
+        Dim plugin As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("BrokenPlugin"), AssemblyBuilderAccess.Save, Directory.CreateDirectory(Path.Combine(folder, "plugins")).FullName)
+        plugin.DefineDynamicModule("BrokenPlugin", "BrokenPlugin.dll").DefineType("BrokenPlugin.Derived", TypeAttributes.Public, baseType).CreateType()
+        plugin.Save("BrokenPlugin.dll")
+        PluginManager.CreateInstance(Path.Combine(folder, "TranscribeUI.exe"))
+
+        Assert.Contains(GetType(CsvRowSource), PluginManager.Instance.RowSources)
     End Sub
 
     <Fact>

@@ -62,9 +62,21 @@ Public Class ProjectWindowTests
         Raise(form.lvwSources, "OnAfterLabelEdit", New LabelEditEventArgs(0, "people"))
         Assert.Same(UI().CurrentProject.Sources(0), UI().CurrentProject.Sources.Item("people"))
 
+        Dim removed As RowSource = UI().CurrentProject.Sources(0)
         form.btnRemoveSource.PerformClick()
         Assert.Empty(UI().CurrentProject.Sources)
         Assert.Empty(form.lvwSources.Items)
+
+        removed.Name = "gone"
+        Dim sources As RowSourceCollection = UI().CurrentProject.Sources
+        Assert.False(sources.Contains("gone"))
+        AddCsv(form, csv)
+        sources(0) = removed
+        Assert.Same(removed, sources.Item("gone"))
+        Assert.False(sources.Contains("people.csv"))
+        sources.Clear()
+        sources.Add(removed)
+        Assert.Equal({"gone"}, sources.Select(Function(s) s.Name))
     End Sub
 
     <Fact>

@@ -40,16 +40,17 @@ Public Class TargetTests
 
     <Fact>
     Public Sub LookupMapsSourceValuesThroughTheTarget()
-        Dim project As ImportProject = NewProject(MakeTarget(TargetSql & "INSERT INTO Country VALUES ('NZ', 'New Zealand');"))
-        AddSource(project, "Id,Name,Land" & vbLf & "1,Ann,New Zealand" & vbLf & "2,Bob,Atlantis" & vbLf, "Customer",
+        Dim project As ImportProject = NewProject(MakeTarget(TargetSql & "INSERT INTO Country VALUES ('NZ', 'New Zealand'); INSERT INTO Country VALUES ('XX', NULL);"))
+        AddSource(project, "Id,Name,Land" & vbLf & "1,""Lee, Ann"",New Zealand" & vbLf & "2,Bob,Atlantis,more" & vbLf & "3,Cy" & vbLf, "Customer",
                   Simple("Id", "Id"), Simple("Name", "Name"),
                   New LookupColumnMapper("Country", "", "Country", "Name", "Code") With {.SourceColumnName = "Land"})
 
         project.CreateImportDataSet()
 
         Dim customers As ImportedDataTable = Table(project, "Customer")
-        Assert.Equal("NZ", Row(customers, "1")("Country"))
+        Assert.Equal({"Lee, Ann", "NZ"}, {Row(customers, "1")("Name"), Row(customers, "1")("Country")})
         Assert.Equal(DBNull.Value, Row(customers, "2")("Country"))
+        Assert.Equal(DBNull.Value, Row(customers, "3")("Country"))
     End Sub
 
     <Fact>
@@ -69,11 +70,13 @@ Public Class TargetTests
 
     <Fact>
     Public Sub ImportInsertsUpdatesAndReportsTheRowThatFails()
-        Dim project As ImportProject = NewProject(MakeTarget(TargetSql & "INSERT INTO Customer (Id, Name) VALUES ('5', 'Eve');"))
-        AddSource(project, "Id,Name" & vbLf & "1,Ann" & vbLf & "2,Bob" & vbLf, "Customer", Simple("Id", "Id"), Simple("Name", "Name"))
+        Dim project As ImportProject = NewProject(MakeTarget(TargetSql & "ALTER TABLE Customer ADD COLUMN [First Day] TEXT; INSERT INTO Customer (Id, Name) VALUES ('5', 'Eve');"))
+        AddSource(project, "Id,Name,Since" & vbLf & "1,Ann,Mon" & vbLf & "2,Bob,Tue" & vbLf, "Customer", Simple("Id", "Id"), Simple("Name", "Name"), Simple("Since", "First Day"))
         project.CreateImportDataSet()
         project.LoadExternalData()
-        Row(Table(project, "Customer"), "5")("Name") = "Eva"
+        Dim eve As DataRow = Row(Table(project, "Customer"), "5")
+        eve("Name") = "Eva"
+        eve("Id") = "6"
         ' Someone else adds Ann's key before the import runs.
         Execute(TargetFile(project), "INSERT INTO Customer (Id, Name) VALUES ('1', 'Other')")
 
@@ -84,6 +87,6 @@ Public Class TargetTests
 
         Assert.Equal({"1"}, failures)
         Assert.NotEqual("", Row(Table(project, "Customer"), "1").GetColumnError(0))
-        Assert.Equal("1|Other; 2|Bob; 5|Eva", Query(TargetFile(project), "SELECT Id, Name FROM Customer ORDER BY Id"))
+        Assert.Equal("1|Other|; 2|Bob|Tue; 6|Eva|", Query(TargetFile(project), "SELECT Id, Name, [First Day] FROM Customer ORDER BY Id"))
     End Sub
 End Class

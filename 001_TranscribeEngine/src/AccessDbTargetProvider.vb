@@ -17,8 +17,8 @@ Public Class AccessDbTargetProvider
     End Function
 
     ''' <summary>
-    ''' Builds, for columns Name, Qty and _Source_Row of table Items: INSERT INTO [Items] (Name,
-    ''' Qty) VALUES ([NewName], [NewQty]). Jet treats each unknown bracketed name as a parameter,
+    ''' Builds, for columns Name, Qty and _Source_Row of table Items: INSERT INTO [Items] ([Name],
+    ''' [Qty]) VALUES ([NewName], [NewQty]). Jet treats each unknown bracketed name as a parameter,
     ''' and OLE DB binds parameters by position, so the values must appear in the order
     ''' CreateImporter adds them.
     ''' </summary>
@@ -32,7 +32,7 @@ Public Class AccessDbTargetProvider
             ' itself; the database table has no such column.
             If Not ignoreFields.Contains(table.Columns(i).ColumnName) Then
                 If Not first Then sql &= ", "
-                sql &= table.Columns(i).ColumnName
+                sql &= String.Format("[{0}]", table.Columns(i).ColumnName)
                 first = False
             End If
         Next
@@ -73,7 +73,7 @@ Public Class AccessDbTargetProvider
         For i = 0 To table.Columns.Count - 1
             If Not ignoreFields.Contains(table.Columns(i).ColumnName) Then
                 If Not first Then sql &= ", "
-                sql &= String.Format("{0} = [New{0}]", table.Columns(i).ColumnName)
+                sql &= String.Format("[{0}] = [New{0}]", table.Columns(i).ColumnName)
                 first = False
             End If
         Next
@@ -83,7 +83,7 @@ Public Class AccessDbTargetProvider
         For i = 0 To table.PrimaryKey.Length - 1
             If Not ignoreFields.Contains(table.PrimaryKey(i).ColumnName) Then
                 If Not first Then sql &= " AND "
-                sql &= String.Format("{0} = [Old{0}]", table.PrimaryKey(i).ColumnName)
+                sql &= String.Format("[{0}] = [Old{0}]", table.PrimaryKey(i).ColumnName)
                 first = False
             End If
         Next

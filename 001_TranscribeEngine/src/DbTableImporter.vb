@@ -63,9 +63,11 @@ Public Class DbTableImporter
                 cmd = InsertCommand
             ElseIf row.RowState = DataRowState.Modified Then
                 cmd = UpdateCommand
+                ' The WHERE part finds the row by its key as it was read, so an edited key still
+                ' updates that row.
                 For Each dataCol As DataColumn In Table.PrimaryKey
                     param = CType(cmd.Parameters("Old" & dataCol.ColumnName), IDbDataParameter)
-                    param.Value = row(dataCol)
+                    param.Value = row(dataCol, DataRowVersion.Original)
                 Next
             End If
 

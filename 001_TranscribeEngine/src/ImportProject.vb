@@ -185,11 +185,10 @@ Public Class ImportProject
     End Sub
 
     Public Sub Save(ByVal file As System.IO.FileInfo)
-        ' FileMode.Create overwrites an existing file. If Save throws, the stream is not closed
-        ' here.
-        Dim stream As System.IO.FileStream = file.Open(IO.FileMode.Create)
-        Save(stream)
-        stream.Close()
+        ' FileMode.Create overwrites an existing file.
+        Using stream As System.IO.FileStream = file.Open(IO.FileMode.Create)
+            Save(stream)
+        End Using
     End Sub
 
     ''' <summary>
@@ -218,10 +217,9 @@ Public Class ImportProject
 
     Public Shared Function Load(ByVal file As System.IO.FileInfo) As ImportProject
         ' FileMode.Open throws when the file does not exist.
-        Dim stream As System.IO.Stream = file.Open(IO.FileMode.Open)
-        Dim p As ImportProject = Load(stream)
-        stream.Close()
-        Return p
+        Using stream As System.IO.Stream = file.Open(IO.FileMode.Open)
+            Return Load(stream)
+        End Using
     End Function
 
     Public Shared Function Load(ByVal stream As System.IO.Stream) As ImportProject

@@ -72,8 +72,8 @@ Public Class LookupColumnMapper : Inherits ColumnMapper
 
         For Each r As DataRow In _lookupTable.Rows
             ' Compares as Object, so the lookup and source values must be comparable or this
-            ' throws.
-            If r.Item(_lookupField) = row.Item(SourceColumn) Then
+            ' throws. An empty value on either side matches nothing.
+            If Not IsDBNull(r.Item(_lookupField)) AndAlso Not IsDBNull(row.Item(SourceColumn)) AndAlso r.Item(_lookupField) = row.Item(SourceColumn) Then
                 Return r.Item(_resultField)
             End If
         Next

@@ -97,7 +97,14 @@ Public Class PluginManager
         ' such as CsvRowSource are found too. A type is listed only if it both derives from the
         ' base and carries the matching attribute.
         For Each asm As Assembly In AppDomain.CurrentDomain.GetAssemblies
-            For Each t As Type In asm.GetTypes
+            Dim types() As Type
+            Try
+                types = asm.GetTypes
+            Catch ex As ReflectionTypeLoadException
+                ' A plugin that needs a missing assembly keeps the types that did load.
+                types = ex.Types.Where(Function(t) t IsNot Nothing).ToArray
+            End Try
+            For Each t As Type In types
                 If GetType(IDuplicateChecker).IsAssignableFrom(t) AndAlso Not AttributeHelper.GetAttribute(Of DuplicateCheckerAttribute)(t) Is Nothing Then
                     DuplicationCheckers.Add(t)
                 End If

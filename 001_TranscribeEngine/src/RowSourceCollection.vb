@@ -53,7 +53,34 @@ Public Class RowSourceCollection
 
     Protected Overrides Sub RemoveItem(ByVal index As Integer)
         _hashtable.Remove(Me.Item(index).Name)
+        RemoveHandler Me.Item(index).BeforeNameChanged, AddressOf RowSource_BeforeNameChanged
+        RemoveHandler Me.Item(index).NameChanged, AddressOf RowSource_NameChanged
         MyBase.RemoveItem(index)
+    End Sub
+
+    Protected Overrides Sub ClearItems()
+        For Each item As RowSource In Me
+            RemoveHandler item.BeforeNameChanged, AddressOf RowSource_BeforeNameChanged
+            RemoveHandler item.NameChanged, AddressOf RowSource_NameChanged
+        Next
+        _hashtable.Clear()
+        MyBase.ClearItems()
+    End Sub
+
+    ''' <summary>
+    ''' The old source leaves the name index and the new one enters it, as in RemoveItem and
+    ''' InsertItem.
+    ''' </summary>
+    Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As RowSource)
+        Dim oldItem As RowSource = Me.Item(index)
+        _hashtable.Remove(oldItem.Name)
+        _hashtable.Add(item.Name, item)
+        RemoveHandler oldItem.BeforeNameChanged, AddressOf RowSource_BeforeNameChanged
+        RemoveHandler oldItem.NameChanged, AddressOf RowSource_NameChanged
+        MyBase.SetItem(index, item)
+        If Not Project Is Nothing Then item.Project = Project
+        AddHandler item.BeforeNameChanged, AddressOf RowSource_BeforeNameChanged
+        AddHandler item.NameChanged, AddressOf RowSource_NameChanged
     End Sub
 
     Private Sub RowSource_BeforeNameChanged(ByVal sender As Object, ByVal e As EventArgs)

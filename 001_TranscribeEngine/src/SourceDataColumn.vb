@@ -34,7 +34,7 @@ Public Class SourceDataColumn : Inherits DataColumn
             _mapper = value
             ' While the source is loading, attaching is put off. SourceDataTable attaches every
             ' mapper when the source's Loaded event fires.
-            If Not _mapper Is Nothing And _
+            If Not _mapper Is Nothing AndAlso _
                 Not Me.ImportableTable.Source.Loading Then
                 _mapper.SetSourceColumn(Me)
             End If

@@ -35,6 +35,7 @@ Public Class TargetEntity
         End Get
         Set(ByVal value As Type)
             _duplicateChecker = value
+            OnDuplicateCheckerChanged(Me, EventArgs.Empty)
         End Set
     End Property
 
