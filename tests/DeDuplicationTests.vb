@@ -58,5 +58,9 @@ Public Class DeDuplicationTests
         Assert.Equal(form.pbrAll.Maximum, form.pbrAll.Value)
         Assert.Equal(5, form.pbrAll.Maximum)
         Assert.Equal("1|Ann; 100|Ann; 2|Bob; 3|Bob; 4|Cy", Query(TargetFile(project), "SELECT Id, Name FROM Customer ORDER BY Id"))
+
+        form.Close()
+        project.CreateImportDataSet()
+        Assert.NotSame(project.ImportDataSet, form.dvwData.DataSource)
     End Sub
 End Class

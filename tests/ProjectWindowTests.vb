@@ -106,6 +106,19 @@ Public Class ProjectWindowTests
         Dim mapper As LookupColumnMapper = Assert.IsType(Of LookupColumnMapper)(source.Mappers(2))
         Assert.Equal({"Country", "Name", "Code", "Country"}, {mapper.LookupEntity, mapper.LookupField, mapper.ResultField, mapper.Destination})
         Assert.Equal({"Land", "Lookup", "Country"}, form.lvwColumns.Items(2).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(i) i.Text))
+
+        source.Mappers.Item(0) = New IncrementColumnMapper("Id", 1000, -1)
+        WhenShown("ConfigureColumnMappingForm", Sub(f)
+                                                    Dim mapping As ConfigureColumnMappingForm = DirectCast(f, ConfigureColumnMappingForm)
+                                                    Assert.Equal({1000D, -1D}, {mapping.nudIncrementStart.Value, mapping.nudIncrementStep.Value})
+                                                    mapping.txtIncrementDefault.Text = "0"
+                                                    mapping.btnOK.PerformClick()
+                                                End Sub)
+        form.lvwColumns.Items(0).Selected = True
+        Raise(form.lvwColumns, "OnDoubleClick", EventArgs.Empty)
+
+        Dim counter As IncrementColumnMapper = Assert.IsType(Of IncrementColumnMapper)(source.Mappers(0))
+        Assert.Equal({"1000", "-1", "0"}, {CStr(counter.Start), CStr(counter.Step), counter.DefaultValue})
     End Sub
 
     <Fact>

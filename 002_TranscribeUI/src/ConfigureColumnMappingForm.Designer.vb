@@ -304,6 +304,8 @@ Partial Class ConfigureColumnMappingForm
         Me.nudIncrementStep.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.nudIncrementStep.Location = New System.Drawing.Point(104, 40)
+        Me.nudIncrementStep.Maximum = New Decimal(New Integer() {2147483647, 0, 0, 0})
+        Me.nudIncrementStep.Minimum = New Decimal(New Integer() {-2147483648, 0, 0, -2147483648})
         Me.nudIncrementStep.Name = "nudIncrementStep"
         Me.nudIncrementStep.Size = New System.Drawing.Size(464, 20)
         Me.nudIncrementStep.TabIndex = 11
@@ -314,6 +316,8 @@ Partial Class ConfigureColumnMappingForm
         Me.nudIncrementStart.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.nudIncrementStart.Location = New System.Drawing.Point(104, 8)
+        Me.nudIncrementStart.Maximum = New Decimal(New Integer() {2147483647, 0, 0, 0})
+        Me.nudIncrementStart.Minimum = New Decimal(New Integer() {-2147483648, 0, 0, -2147483648})
         Me.nudIncrementStart.Name = "nudIncrementStart"
         Me.nudIncrementStart.Size = New System.Drawing.Size(464, 20)
         Me.nudIncrementStart.TabIndex = 10

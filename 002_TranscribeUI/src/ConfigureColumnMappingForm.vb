@@ -59,8 +59,8 @@ Public Class ConfigureColumnMappingForm
         ElseIf TypeOf Column.Mapper Is IncrementColumnMapper Then
             tbcMapping.SelectedTab = tbpIncrement
 
-            ' NumericUpDown throws on values outside its Minimum and Maximum, which here keep
-            ' their defaults of 0 and 100.
+            ' NumericUpDown throws on values outside its Minimum and Maximum, which here span
+            ' every Integer.
             nudIncrementStart.Value = DirectCast(Column.Mapper, IncrementColumnMapper).Start
             nudIncrementStep.Value = DirectCast(Column.Mapper, IncrementColumnMapper).Step
             cboIncrementTargetField.SelectedItem = DirectCast(Column.Mapper, IncrementColumnMapper).Destination
@@ -99,7 +99,7 @@ Public Class ConfigureColumnMappingForm
             mapper = New LookupColumnMapper(cboLookupTargetField.Text, txtLookupDefaultValue.Text, cboLookupSource.Text, cboLookupField.Text, cboLookupValueField.Text)
         ElseIf tbcMapping.SelectedTab Is tbpIncrement Then
             'Create Increment Mapper
-            mapper = New IncrementColumnMapper(cboIncrementTargetField.Text, Convert.ToInt32(nudIncrementStart.Value), Convert.ToInt32(nudIncrementStep.Value))
+            mapper = New IncrementColumnMapper(cboIncrementTargetField.Text, Convert.ToInt32(nudIncrementStart.Value), Convert.ToInt32(nudIncrementStep.Value)) With {.DefaultValue = txtIncrementDefault.Text}
         Else
             'Create No Mapper
             mapper = Nothing

@@ -148,25 +148,27 @@ Public Class TranscribeUIManager
     Public Sub ShowAbout()
         Dim about As New AboutForm
         about.ShowDialog()
+        about.Dispose()
     End Sub
 
     Public Overrides Function OpenFile(ByVal windowTitle As String, ByVal filter As String) As String
-        Dim dialog As New OpenFileDialog
-        With dialog
-            .Title = windowTitle
-            .CheckFileExists = True
-            .Filter = filter
-            .Multiselect = False
-            .ShowHelp = False
-            .ShowReadOnly = False
-            If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                Return dialog.FileName
-            Else
-                ' Cancelling never returns Nothing or an empty path, so callers must catch
-                ' OperationCanceledException.
-                Throw New System.OperationCanceledException("The user canceled the dialog")
-            End If
-        End With
+        Using dialog As New OpenFileDialog
+            With dialog
+                .Title = windowTitle
+                .CheckFileExists = True
+                .Filter = filter
+                .Multiselect = False
+                .ShowHelp = False
+                .ShowReadOnly = False
+                If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                    Return dialog.FileName
+                Else
+                    ' Cancelling never returns Nothing or an empty path, so callers must catch
+                    ' OperationCanceledException.
+                    Throw New System.OperationCanceledException("The user canceled the dialog")
+                End If
+            End With
+        End Using
     End Function
 
 

@@ -92,6 +92,7 @@ Public Class TypeDialog
         ' Type is taken whatever the result. The Boolean return says whether OK was chosen.
         Dim result As DialogResult = form.ShowDialog(Control.FromHandle(hwndOwner))
         _type = form.SelectedType
+        form.Dispose()
         Return result = DialogResult.OK
     End Function
 
