@@ -9,7 +9,6 @@ Public Module ArrayBuilder
                                     ByVal source As IEnumerable(Of TFrom), _
                                     ByVal f As Func(Of TFrom, TTo)) As List(Of TTo)
 
-        Dim i As Integer = 0
         Dim result As New List(Of TTo)
         Dim enumer As IEnumerator(Of TFrom) = source.GetEnumerator()
         Do While (enumer.MoveNext())

@@ -1,5 +1,3 @@
-Imports Transcribe.Engine.Threading
-
 ''' <summary>
 ''' Runs every table importer in turn and passes their per-row events on to one listener.
 ''' </summary>

@@ -56,7 +56,7 @@ Public MustInherit Class DbTargetProvider
     ''' </summary>
     Public Overrides Function CreateImporter(table As ImportedDataTable) As TableImporter
         Dim insertCmd As IDbCommand = CreateCommand(GenerateInsertCommand(table))
-        Dim newUpdCmd As IDbCommand = CreateCommand(GenerateUpdateCommand(table))
+        Dim updateCmd As IDbCommand = CreateCommand(GenerateUpdateCommand(table))
 
         For Each column As DataColumn In table.Columns
             If Not ignoreFields.Contains(column.ColumnName) Then
@@ -65,22 +65,22 @@ Public MustInherit Class DbTargetProvider
                 param.DbType = TypeToDbType(column.DataType)
                 insertCmd.Parameters.Add(param)
 
-                param = newUpdCmd.CreateParameter
+                param = updateCmd.CreateParameter
                 param.ParameterName = "New" & column.ColumnName
                 param.DbType = TypeToDbType(column.DataType)
-                newUpdCmd.Parameters.Add(param)
+                updateCmd.Parameters.Add(param)
             End If
         Next
         ' Key columns get both a New parameter (added in the loop above) and an Old one. The Old
         ' parameter feeds the WHERE clause of the update.
         For Each pk As DataColumn In table.PrimaryKey
-            Dim param As IDataParameter = newUpdCmd.CreateParameter
+            Dim param As IDataParameter = updateCmd.CreateParameter
             param.ParameterName = "Old" & pk.ColumnName
             param.DbType = TypeToDbType(pk.DataType)
-            newUpdCmd.Parameters.Add(param)
+            updateCmd.Parameters.Add(param)
         Next
 
-        Return New DbTableImporter(insertCmd, newUpdCmd, table)
+        Return New DbTableImporter(insertCmd, updateCmd, table)
     End Function
 
     Public Overrides Sub FillTable(table As ImportedDataTable)

@@ -101,7 +101,6 @@ Public Class ImportProject
                     End If
                 End If
             Next
-            Dim targetProvider As TargetProvider = Me.TargetInfo.GetProvider()
             Dim keyCols As TargetColumnCollection = Me.TargetInfo.GetSchema()(r.TargetEntityName).GetKeyColumns()
             Dim pk(keyCols.Count - 1) As DataColumn
             Dim index As Integer = 0
@@ -167,7 +166,7 @@ Public Class ImportProject
             If TypeOf t Is ImportedDataTable Then
                 Dim it As ImportedDataTable = DirectCast(t, ImportedDataTable)
 
-                importer.Importers.Add(Me.TargetInfo.GetProvider().CreateImporter(DirectCast(t, ImportedDataTable)))
+                importer.Importers.Add(Me.TargetInfo.GetProvider().CreateImporter(it))
             End If
         Next
         Return importer

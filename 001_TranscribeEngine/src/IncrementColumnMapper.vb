@@ -50,6 +50,6 @@ Public Class IncrementColumnMapper : Inherits ColumnMapper
     Public Overrides Function GetValue(ByVal row As DataRow) As Object
         ' Uses the row's position in the source table, not its content. Start 10, step 5 gives 10,
         ' 15, 20 for rows 0, 1, 2.
-        Return Start + CInt(SourceColumn.Table.Rows.IndexOf(row)) * [Step]
+        Return Start + SourceColumn.Table.Rows.IndexOf(row) * [Step]
     End Function
 End Class
