@@ -65,13 +65,13 @@ Friend Class FactoryForm
         ' first appears.
         For Each ti In _types
             tilvi = New TypeInfoListViewItem(ti)
-            LoadImageForSourceListViewItem(tilvi)
+            LoadImageForTypeInfoListViewItem(tilvi)
 
             lvwTypes.Items.Add(tilvi)
         Next
     End Sub
 
-    Private Sub LoadImageForSourceListViewItem(ByVal tilvi As TypeInfoListViewItem)
+    Private Sub LoadImageForTypeInfoListViewItem(ByVal tilvi As TypeInfoListViewItem)
         ' Images are cached by key, so types sharing an ImageResourceName load the resource only
         ' once.
         If Not lvwTypes.SmallImageList.Images.ContainsKey(tilvi.ImageKey) Then
@@ -106,7 +106,7 @@ Friend Class FactoryForm
         End If
     End Sub
 
-    Private Sub lstTypes_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwTypes.DoubleClick
+    Private Sub lvwTypes_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwTypes.DoubleClick
         Accept()
     End Sub
 

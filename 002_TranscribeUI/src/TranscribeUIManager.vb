@@ -5,15 +5,15 @@ Imports Transcribe.Engine
 Public Class TranscribeUIManager
     Inherits UIManager
 
-    Public Shadows Event ProjectChanging As System.EventHandler
-    Public Shadows Event ProjectChanged As System.EventHandler
+    Public Event ProjectChanging As System.EventHandler
+    Public Event ProjectChanged As System.EventHandler
 
 
     ''' <summary>
     ''' This holds a usable value only after InitialiseInstance has stored a TranscribeUIManager in
     ''' UIManager.UI.
     ''' </summary>
-    Public Shared Shadows ReadOnly Property TranscribeUI() As TranscribeUIManager
+    Public Shared ReadOnly Property TranscribeUI() As TranscribeUIManager
         Get
             Return CType(UIManager.UI, TranscribeUIManager)
         End Get
@@ -26,7 +26,7 @@ Public Class TranscribeUIManager
     End Sub
 
 
-    Public Shadows Property CurrentProject() As ImportProject
+    Public Property CurrentProject() As ImportProject
         Get
             Return _currentProject
         End Get
@@ -95,10 +95,10 @@ Public Class TranscribeUIManager
         _targetSchema = New TargetSchemaForm
         ' Clearing the field on close makes the next ShowTargetSchema build a new form instead of
         ' showing a closed one.
-        AddHandler _targetSchema.FormClosed, AddressOf _targetSchema_Formclosed
+        AddHandler _targetSchema.FormClosed, AddressOf _targetSchema_FormClosed
     End Sub
 
-    Private Sub _targetSchema_Formclosed(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub _targetSchema_FormClosed(ByVal sender As Object, ByVal e As EventArgs)
         _targetSchema = Nothing
     End Sub
 
